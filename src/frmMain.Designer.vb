@@ -137,6 +137,7 @@ Partial Class frmMain
         '
         'txtOutFile
         '
+        Me.txtOutFile.AllowDrop = True
         Me.txtOutFile.Location = New System.Drawing.Point(11, 99)
         Me.txtOutFile.Name = "txtOutFile"
         Me.txtOutFile.Size = New System.Drawing.Size(354, 20)

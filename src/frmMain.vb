@@ -179,6 +179,7 @@ JustReturn:
         Me.Refresh()
         If Len(tStr) Then   'User started the program with a file name.
             txtInFile.Text = Trim(tStr)
+            inFileName = txtInFile.Text
             readInFile()
         Else
             ' With no start-up file, the clear resets the list and the status labels.

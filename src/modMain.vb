@@ -115,7 +115,7 @@ Module modMain
             If copyMethod = useFTP Then
                 ' This must stay the same file as tmpFileName, because renameCurrPdf reads and
                 ' moves that path.
-                downStr = "C:\DS~Temp\Temp.pdf"
+                downStr = tmpFileName
                 If isMetric Then
                     ftpStr = "ftp://ftp.datasheets.example/geod/PDF Metric Sheet/" & prefix & currGsid & ".pdf"
                 Else
@@ -281,6 +281,7 @@ L1:     tStr = "The output file is in use.  Close it" & vbNewLine _
 
         ' Only adjacent duplicates are removed; the index stays put after RemoveAt because the
         ' next item shifts into it.
+        i = 0
         Do While i < frmMain.cmbGsidList.Items.Count
             If prevName = frmMain.cmbGsidList.Items.Item(i) Then
                 frmMain.cmbGsidList.Items.RemoveAt(i)
@@ -294,10 +295,10 @@ L1:     tStr = "The output file is in use.  Close it" & vbNewLine _
     Public Sub renameCurrPdf()
         ' Routine to rename the pdf file to the PrideRio name and the
         ' Monument type as listed in the file.
-        Dim fName As String = "C:\DS~Temp\Temp.pdf"
+        Dim fName As String = tmpFileName
         Dim tPos As Integer
         Dim psi As New ProcessStartInfo("cmd.exe", "/k " _
-                & "pdftotext -q -layout " & fName & """")
+                & "pdftotext -q -layout """ & fName & """")
         psi.WindowStyle = ProcessWindowStyle.Hidden
         psi.CreateNoWindow = True
         Process.Start(psi)
@@ -312,7 +313,7 @@ L1:     tStr = "The output file is in use.  Close it" & vbNewLine _
             tPos = InStr(1, buf, "PrideRio Name:", vbTextCompare)
             If tPos > 0 Then
                 ' Found the line with PrideRio name.
-                tStr = Trim(Mid(buf, tPos + 12, 40))
+                tStr = Trim(Mid(buf, tPos + 14, 40))
                 Do
                     ' Convert spaces in tStr to dashes.
                     tPos = InStr(tStr, " ")
@@ -331,7 +332,7 @@ L1:     tStr = "The output file is in use.  Close it" & vbNewLine _
                 ' The result looks like "AB-12-C Disk.pdf", where the type is the text before the
                 ' first comma.
                 tStr = tStr & " " & buf & ".pdf"
-                IO.File.Move(tmpFileName, workDir & " \" & tStr)
+                IO.File.Move(tmpFileName, workDir & "\" & tStr)
                 Exit While
             End If
         End While
