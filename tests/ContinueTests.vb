@@ -1,5 +1,3 @@
-Imports IxtaLix
-
 ' Continue and Exit through the built program, started with a list file as the README starts it
 ' (stubs/start) and clicked with xdotool; renameCurrPdf's rule in this process.
 Public Class ContinueTests

@@ -1,5 +1,3 @@
-Imports IxtaLix
-
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ' The jobs of frmMain and the About box, through the default instances that modMain works on.
