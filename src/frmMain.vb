@@ -53,7 +53,7 @@ JustReturn:
         On Error GoTo JustReturn        'User did not select a file
         ofdGetOutFile.ShowDialog()
         If Not System.IO.File.Exists(ofdGetOutFile.FileName) Then
-            System.IO.File.Create(ofdGetOutFile.FileName)
+            System.IO.File.Create(ofdGetOutFile.FileName).Close()
         End If
         On Error GoTo 0
         txtOutFile.Text = ofdGetOutFile.FileName

@@ -121,11 +121,14 @@ Module modMain
                 Else
                     ftpStr = "ftp://ftp.datasheets.example/geod/PDF Single Sheet/" & prefix & currGsid & ".pdf"
                 End If
-                ' Only write errors are caught inside; a failed download raises here with no
-                ' handler.
+                ' A failed download is reported inside and the sheet is skipped.
                 FTPDownloadFile(downStr, ftpStr, "", "")
             Else
+                ' A sheet missing on the share is reported and skipped, as a failed download is.
+                On Error Resume Next
                 IO.File.Copy(prefix & currGsid & ".pdf", workDir & "\" & "Temp.pdf", True)
+                If Err.Number <> 0 Then MsgBox(Err.Description, vbCritical, "Error")
+                On Error GoTo 0
             End If
             renameCurrPdf()
         Next
@@ -139,15 +142,13 @@ Module modMain
             IO.File.Delete(frmMain.txtOutFile.Text)
         End If
         On Error GoTo 0
-        Dim psi As New ProcessStartInfo("cmd.exe", "/k " _
+        Dim psi As New ProcessStartInfo("cmd.exe", "/c " _
                 & "pdftk " & workDir & "\*.pdf cat output """ _
                & Replace(frmMain.txtOutFile.Text, """", "") & """")
         psi.WindowStyle = ProcessWindowStyle.Hidden
         psi.CreateNoWindow = True
-        Process.Start(psi)
-        ' Process.Start returns without waiting, so this pause is all that lets pdftk read the
-        ' sheets before they are deleted.
-        Threading.Thread.Sleep(2000)
+        ' pdftk must have read the sheets before they are deleted.
+        Process.Start(psi).WaitForExit()
         frmMain.btnClear.PerformClick()
 ' Kill empties workDir of every file, not just the sheets, so nothing else should be kept in that
 ' directory.
@@ -172,10 +173,9 @@ L1:     tStr = "The output file is in use.  Close it" & vbNewLine _
         Dim WebClient As New WebClient()
         'Adds the FTP login info to the webclient object
         WebClient.Credentials = New NetworkCredential(ftpusername, ftppassword)
-        'Downloads the requested file as new byte array from FTP server
-        Dim data As Byte() = WebClient.DownloadData(ftpuri)
-
         Try
+            'Downloads the requested file as new byte array from FTP server
+            Dim data As Byte() = WebClient.DownloadData(ftpuri)
             'Creates a FileStream object
             Dim FileStream As System.IO.FileStream
             'Create a new file at requested path or if file at path already exists overwrite with blank file
@@ -252,6 +252,7 @@ L1:     tStr = "The output file is in use.  Close it" & vbNewLine _
                 End If
             Loop
         Loop
+        inFile.Close()
         ' The default output name comes from the input name, e.g. "D:\jobs\list.txt" gives
         ' "D:\jobs\list.pdf".
         If Len(frmMain.txtOutFile.Text) = 0 Then _
@@ -297,14 +298,14 @@ L1:     tStr = "The output file is in use.  Close it" & vbNewLine _
         ' Monument type as listed in the file.
         Dim fName As String = tmpFileName
         Dim tPos As Integer
-        Dim psi As New ProcessStartInfo("cmd.exe", "/k " _
+        Dim psi As New ProcessStartInfo("cmd.exe", "/c " _
                 & "pdftotext -q -layout """ & fName & """")
         psi.WindowStyle = ProcessWindowStyle.Hidden
         psi.CreateNoWindow = True
-        Process.Start(psi)
-        ' pdftotext runs detached; the pause gives it time to write the text before it is opened
-        ' below.
-        Threading.Thread.Sleep(1000)
+        ' pdftotext must have written the text before it is opened below.
+        Process.Start(psi).WaitForExit()
+        ' pdftotext writes no text when the sheet did not come, so there is nothing to rename.
+        If Not IO.File.Exists(txtFileName) Then Exit Sub
         ' With no output name given, pdftotext writes Temp.txt beside Temp.pdf, which is
         ' txtFileName; both paths must share that base name.
         inFile = My.Computer.FileSystem.OpenTextFileReader(txtFileName)

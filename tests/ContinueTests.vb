@@ -1,9 +1,19 @@
 ' Continue and Exit through the built program, started with a list file as the README starts it
-' (stubs/start) and clicked with xdotool; renameCurrPdf's rule in this process.
+' (stubs/start) and clicked with xdotool; renameCurrPdf's rule in this process. pdftotext and pdftk
+' start 3 s late, as on a slow machine, and GSID 103 is missing on the server and the share.
 Public Class ContinueTests
 
     Private Shared ReadOnly root As String = FindRoot()
     Private Shared ReadOnly stubs As String = IO.Path.Combine(root, "stubs")
+
+    Shared Sub New()
+        Dim slow = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N"))).FullName
+        For Each tool In {"pdftotext", "pdftk"}
+            IO.File.WriteAllText(IO.Path.Combine(slow, tool), "#!/bin/sh" & vbLf & "sleep 3; exec /usr/bin/" & tool & " ""$@""" & vbLf)
+            Run("chmod", "+x " & IO.Path.Combine(slow, tool))
+        Next
+        Environment.SetEnvironmentVariable("PATH", stubs & ":" & slow & ":" & Environment.GetEnvironmentVariable("PATH"))
+    End Sub
 
     Private Shared Function FindRoot() As String
         Dim dir As New IO.DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
@@ -30,7 +40,7 @@ Public Class ContinueTests
 
         Sub New(startArgs As String)
             Dim list = IO.Path.GetTempFileName()
-            IO.File.WriteAllText(list, "101, 102" & vbLf)
+            IO.File.WriteAllText(list, "101, 103, 102" & vbLf)
             program = Process.Start(New ProcessStartInfo("bash", IO.Path.Combine(stubs, "start") & " " & startArgs & " " & list) With {.UseShellExecute = False})
             Dim window = Run("timeout", "60 xdotool search --sync --onlyvisible --name ""Get a List of Data Sheets""").Split(CChar(vbLf))(0)
             If window = "" Then program.Kill()
@@ -59,6 +69,9 @@ Public Class ContinueTests
         Run("xdotool", "key End shift+Home")
         Run("xdotool", "type --delay 20 " & outFile)
         program.Click(252, 141)
+        Dim ok = Run("timeout", "60 xdotool search --sync --onlyvisible --name ^OK$").Split(CChar(vbLf))(0)
+        Assert.NotEqual("", ok)
+        Run("xdotool", "mousemove --window " & ok & " 5 5 click 1")
         Assert.True(program.Ended())
         Return Run("pdftotext", outFile & " -").Split(ChrW(12))
     End Function
@@ -98,7 +111,6 @@ Public Class ContinueTests
 
     <Fact>
     Public Sub SheetIsRenamedAfterPrideRioNameAndMonumentType()
-        Environment.SetEnvironmentVariable("PATH", stubs & ":" & Environment.GetEnvironmentVariable("PATH"))
         Dim renamed = workDir & "\MN-12-C Disk.pdf"
         IO.File.Delete(renamed)
         IO.File.Copy(IO.Path.Combine(stubs, "ftp/geod/PDF Single Sheet/GSID_101.pdf"), tmpFileName, True)

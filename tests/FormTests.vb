@@ -114,4 +114,15 @@ Public Class FormTests
         Assert.Equal("/tmp/sheets.pdf", form.txtOutFile.Text)
     End Sub
 
+    <Fact>
+    Public Sub TypedOutputFileIsCreatedAndLeftClosedByBrowse()
+        ' The dialog takes no new file, so Browse is cancelled and the typed name stands.
+        Dim name = IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".pdf")
+        form.txtOutFile.Text = name
+        Process.Start("bash", "-c ""w=$(timeout 30 xdotool search --sync --onlyvisible --name '^Cancel$'); xdotool mousemove --window $w 5 5 click 1""")
+        form.btnGetOutFile_Click(Nothing, EventArgs.Empty)
+        Assert.Equal(name, form.txtOutFile.Text)
+        IO.File.Open(name, IO.FileMode.Open, IO.FileAccess.ReadWrite, IO.FileShare.None).Close()
+    End Sub
+
 End Class
