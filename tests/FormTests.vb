@@ -46,6 +46,7 @@ Public Class FormTests
         Assert.Contains("1.3.4.0", about.lblVersion.Text)
         Assert.Contains("September 2, 2017", about.lblBuildDate.Text)
         about.Close()
+        Application.DoEvents()
     End Sub
 
     <Fact>
