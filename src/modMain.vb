@@ -74,8 +74,8 @@ Module modMain
             MsgBox("Must specify an output file name", vbCritical, "Error")
             Exit Sub
         End If
-        ' Compare mode 1 is text compare, so ".PDF" is accepted too.
-        If StrComp(Right(frmMain.txtOutFile.Text, 4), ".pdf", 1) <> 0 Then
+        ' A text compare accepts ".PDF" too.
+        If StrComp(Right(frmMain.txtOutFile.Text, 4), ".pdf", vbTextCompare) <> 0 Then
             MsgBox("Output file name must end in .pdf.",
                     vbCritical, "Error")
             Exit Sub
@@ -212,7 +212,7 @@ L1:     tStr = "The output file is in use.  Close it" & vbNewLine _
             (inFileName)
         Catch
             ' End stops the application if the input cannot be opened.
-            MsgBox("File Error", 0 + vbCritical,
+            MsgBox("File Error", vbOKOnly + vbCritical,
                    "Input File Does Not Exist!")
             End
         End Try
