@@ -58,7 +58,7 @@ Module modMain
     Public inFileName As String
     Public txtFile, outFile As IO.StreamWriter
     Public gsidCount As Long
-    Public tStr, ftpStr, downStr As String
+    Public tStr, ftpStr As String
     Public copyMethod As Byte
     Public hOpen As Long
     Public hConnection As Long
@@ -113,20 +113,17 @@ Module modMain
             Application.DoEvents()
             currGsid = frmMain.cmbGsidList.Items.Item(i)
             If copyMethod = useFTP Then
-                ' This must stay the same file as tmpFileName, because renameCurrPdf reads and
-                ' moves that path.
-                downStr = tmpFileName
                 If isMetric Then
                     ftpStr = "ftp://ftp.datasheets.example/geod/PDF Metric Sheet/" & prefix & currGsid & ".pdf"
                 Else
                     ftpStr = "ftp://ftp.datasheets.example/geod/PDF Single Sheet/" & prefix & currGsid & ".pdf"
                 End If
                 ' A failed download is reported inside and the sheet is skipped.
-                FTPDownloadFile(downStr, ftpStr, "", "")
+                FTPDownloadFile(tmpFileName, ftpStr, "", "")
             Else
                 ' A sheet missing on the share is reported and skipped, as a failed download is.
                 On Error Resume Next
-                IO.File.Copy(prefix & currGsid & ".pdf", workDir & "\" & "Temp.pdf", True)
+                IO.File.Copy(prefix & currGsid & ".pdf", tmpFileName, True)
                 If Err.Number <> 0 Then MsgBox(Err.Description, vbCritical, "Error")
                 On Error GoTo 0
             End If
@@ -296,10 +293,9 @@ L1:     tStr = "The output file is in use.  Close it" & vbNewLine _
     Public Sub renameCurrPdf()
         ' Routine to rename the pdf file to the PrideRio name and the
         ' Monument type as listed in the file.
-        Dim fName As String = tmpFileName
         Dim tPos As Integer
         Dim psi As New ProcessStartInfo("cmd.exe", "/c " _
-                & "pdftotext -q -layout """ & fName & """")
+                & "pdftotext -q -layout """ & tmpFileName & """")
         psi.WindowStyle = ProcessWindowStyle.Hidden
         psi.CreateNoWindow = True
         ' pdftotext must have written the text before it is opened below.
