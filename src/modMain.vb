@@ -134,7 +134,7 @@ Module modMain
         frmMain.lblCopyCount.Refresh()
         Application.DoEvents()
         ' Delete the existing file so any new one won't append.
-        On Error GoTo L1
+        On Error GoTo OutFileInUse
         If IO.File.Exists(frmMain.txtOutFile.Text) Then
             IO.File.Delete(frmMain.txtOutFile.Text)
         End If
@@ -149,10 +149,10 @@ Module modMain
         frmMain.btnClear.PerformClick()
 ' Kill empties workDir of every file, not just the sheets, so nothing else should be kept in that
 ' directory.
-L0:     Kill(workDir & "\*.*")
+CleanUp: Kill(workDir & "\*.*")
         frmMain.lblCopyCount.Visible = False
         End
-L1:     tStr = "The output file is in use.  Close it" & vbNewLine _
+OutFileInUse: tStr = "The output file is in use.  Close it" & vbNewLine _
                 & "and click Retry or Cancel to quit."
         If MsgBox(tStr, vbCritical + vbRetryCancel, "Error") _
               = vbRetry Then
@@ -163,7 +163,7 @@ L1:     tStr = "The output file is in use.  Close it" & vbNewLine _
         End If
         On Error GoTo 0
         ' On Cancel the merge is skipped and the cleanup still runs before the program ends.
-        GoTo L0
+        GoTo CleanUp
     End Sub
     Private Sub FTPDownloadFile(ByVal downloadpath As String, ByVal ftpuri As String, ByVal ftpusername As String, ByVal ftppassword As String)
         'Creates a new WebClient object
